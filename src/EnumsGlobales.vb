@@ -30,6 +30,8 @@ Public Module EnumsGlobales
         DESCONOCIDO
         MODIFICAR
         NUEVO
+        LECTURA
+        CONSULTA
     End Enum
 
     ''' <summary>
@@ -239,6 +241,7 @@ Public Module EnumsGlobales
     End Enum
 
     'DESCRIPCION  DE ENUM
+    <Runtime.CompilerServices.Extension()>
     Public Function GetDescription([value] As [Enum]) As String
         ' The value must be a named member of its enum: for an undefined number such as CType(24,
         ' ID_TIPOS_PROCESOS), ToString gives "24" and GetField finds no field.
