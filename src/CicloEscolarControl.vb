@@ -14,7 +14,7 @@ Public Class CicloEscolarControl
     Public Sub Inicializar()
         ManejoIntefaz.InicializarNumericUpDown(Today.Year - 1, nupAnioInicial)
         CargarPeriodos()
-        ManejoIntefaz.HabilitarControles(True)
+        Habilitar(True)
     End Sub
 
     ''' <summary>
@@ -28,7 +28,7 @@ Public Class CicloEscolarControl
         nupAnioInicial.Value = cicloEscolar.AnioInicio
         lbAnioFinal.Text = cicloEscolar.AnioFin
         cbPeriodo.Text = cicloEscolar.Periodo
-        ManejoIntefaz.HabilitarControles(False)
+        Habilitar(False)
     End Sub
 
 #End Region

@@ -134,7 +134,8 @@ Partial Public Class FormularioCicloControl
     Private Function ExisteCicloEscolarRegistrado(cicloNuevo As String) As Boolean
         ' Returns False while no records are loaded.
         If Me.dtCiclosEscolares Is Nothing OrElse Me.dtCiclosEscolares.Rows.Count = 0 Then Return False
-        Return dtCiclosEscolares.Select(String.Format("clave_ciclo_escolar = '{0}'", cicloNuevo)).Length > 0
+        ' cicloNuevo comes as CicloEscolarNuevo.ToString gives it, "2026-2027 - S1".
+        Return dtCiclosEscolares.Select(String.Format("clave_ciclo_escolar + ' - ' + periodo = '{0}'", cicloNuevo)).Length > 0
     End Function
 
     ' Manejo de eventos de controles
@@ -185,6 +186,7 @@ Partial Public Class FormularioCicloControl
     ' Procedimientos de insercion de registros existentes en BD
     Private Sub InsercionDeCiclos()
         Dim registroExitoso As Boolean = False
+        Me.FechasCiclo.Lema = tbxLema.Text
 
         ' In LECTURA, or any other state, nothing is saved.
         If Me.Estado = EnumsGlobales.EDO_SISTEMA.NUEVO Then

@@ -287,6 +287,9 @@ Public Class FormularioProcesoControl
         If Not mostrar Then
             ManejoIntefaz.MostrarControl(False, DatosEnviarControl, RequisitosControl, FechasControl, ExamenesControl1)
         Else
+            ' The requisites check the tutoring generations against the selected cycle.
+            RequisitosControl.CicloEscolar = New CicloEscolarNuevo(CicloEscolarActual.Ciclo, CicloEscolarActual.Periodo)
+            RequisitosControl.CicloInscripcion = RequisitosControl.CicloEscolar
             ManejoIntefaz.MostrarControl(MostrarRequisitos, RequisitosControl)
             ManejoIntefaz.MostrarControl(_modoNormal, DatosEnviarControl, FechasControl)
             ManejoIntefaz.MostrarControl(Not _modoNormal, ExamenesControl1)

@@ -121,6 +121,10 @@ Public Module ManejoIntefaz
     ''' </summary>
     Public Sub ActivaTabxIndice(ByVal pestanas As TabControl, ByVal indice As Short)
         pestanas.Visible = True
+        ' Mono no oculta la página que estaba elegida al pasar a -1; elegirla de nuevo y dejarla la oculta.
+        For i As Integer = 0 To pestanas.TabCount - 1
+            If i <> indice AndAlso pestanas.TabPages(i).Visible Then pestanas.SelectedIndex = i
+        Next
         pestanas.SelectedIndex = indice
     End Sub
 

@@ -51,8 +51,9 @@ Friend Module BaseDatos
     ''' </summary>
     Friend Sub InsertarCiclo(ciclo As String, periodo As String, inicio As Date, fin As Date, Optional lema As String = "")
         Consultar("INSERT INTO CiclosEscolares (clave_ciclo_escolar, periodo, inicio_semestre, fin_semestre, ciclo_meses, inicio_cursos,
-                   fin_cursos, inicio_periodo_vacacional, fin_periodo_vacacional, lema_semestre)
-                   VALUES (@p0, @p1, @p2, @p3, @p0 || '/' || @p1, @p2, @p3, @p3, @p3, @p4);
+                   fin_cursos, inicio_periodo_vacacional, fin_periodo_vacacional, lema_semestre, vigenciacorta_inicio_hoja_actividades,
+                   vigenciacorta_fin_hoja_actividades, inicio_periodo_vacacional_fin_cursos, fin_periodo_vacacional_fin_cursos)
+                   VALUES (@p0, @p1, @p2, @p3, @p0 || '/' || @p1, @p2, @p3, @p3, @p3, @p4, @p2, @p3, @p3, @p3);
                    INSERT INTO ModalidadInscripciones VALUES (@p0, @p1, 1)", ciclo, periodo, inicio, fin, lema)
     End Sub
 
