@@ -70,7 +70,7 @@ Public Class FechasControl
 
     Private Sub CargarDatosSelectorHora(dtp As DateTimePicker, hora As Date, marcado As Boolean)
         HabilitarControles(True, dtp)
-        dtp.Text = hora
+        dtp.Value = hora
         ' Forced to True so that loaded hours pass ValidarHora, which rejects an unchecked picker.
         dtp.Checked = marcado
     End Sub

@@ -131,6 +131,10 @@ Friend Class Dialogos
     Friend ReadOnly Titulos As New List(Of String)
     Friend ReadOnly Textos As New List(Of String)
     Friend Respuesta As DialogResult = DialogResult.Yes
+    ''' <summary>
+    ''' Ruta que se escribe en el diálogo de abrir archivo.
+    ''' </summary>
+    Friend Archivo As String
     Private WithEvents _reloj As New Windows.Forms.Timer With {.Interval = 20}
 
     Friend Sub New()
@@ -145,7 +149,22 @@ Friend Class Dialogos
             caja.GetType().GetMethod(If(botones.Count(Function(b) b IsNot Nothing) > 1 AndAlso Respuesta = DialogResult.No, "NoClick", If(botones.Count(Function(b) b IsNot Nothing) > 1, "YesClick", "OkClick")),
                                      BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caja, {caja, EventArgs.Empty})
         Next
+        For Each dialogo In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible).ToList()
+            Titulos.Add(dialogo.Text)
+            Dim controles = Descendientes(dialogo).ToList()
+            controles.OfType(Of ComboBox)().First(Function(c) c.GetType() Is GetType(ComboBox) AndAlso c.DropDownStyle = ComboBoxStyle.DropDown).Text = Archivo
+            controles.OfType(Of Button)().First(Function(b) b.Text = "Open").PerformClick()
+        Next
     End Sub
+
+    Private Shared Iterator Function Descendientes(control As Control) As IEnumerable(Of Control)
+        For Each hijo As Control In control.Controls
+            Yield hijo
+            For Each nieto In Descendientes(hijo)
+                Yield nieto
+            Next
+        Next
+    End Function
 
     Friend ReadOnly Property Ultimo As String
         Get
@@ -157,3 +176,31 @@ Friend Class Dialogos
         _reloj.Dispose()
     End Sub
 End Class
+
+''' <summary>
+''' Escribe un .xlsx mínimo con los valores en la primera columna de la primera hoja.
+''' </summary>
+Friend Module ExcelPrueba
+    Private Const HOJA As String = "http://schemas.openxmlformats.org/spreadsheetml/2006/main"
+    Private Const RELACIONES As String = "http://schemas.openxmlformats.org/package/2006/relationships"
+    Private Const TIPO As String = "http://schemas.openxmlformats.org/officeDocument/2006/relationships/"
+
+    Friend Function Crear(ParamArray valores As String()) As String
+        Dim ruta = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".xlsx")
+        Dim filas = String.Concat(valores.Select(Function(v, i) $"<row r=""{i + 1}""><c r=""A{i + 1}"" t=""inlineStr""><is><t>{v}</t></is></c></row>"))
+        Using zip As New Compression.ZipArchive(File.Create(ruta), Compression.ZipArchiveMode.Create)
+            Escribir(zip, "[Content_Types].xml", "<Types xmlns=""http://schemas.openxmlformats.org/package/2006/content-types""><Default Extension=""rels"" ContentType=""application/vnd.openxmlformats-package.relationships+xml""/><Default Extension=""xml"" ContentType=""application/xml""/><Override PartName=""/xl/workbook.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.sheet.main+xml""/><Override PartName=""/xl/worksheets/sheet1.xml"" ContentType=""application/vnd.openxmlformats-officedocument.spreadsheetml.worksheet+xml""/></Types>")
+            Escribir(zip, "_rels/.rels", $"<Relationships xmlns=""{RELACIONES}""><Relationship Id=""rId1"" Type=""{TIPO}officeDocument"" Target=""xl/workbook.xml""/></Relationships>")
+            Escribir(zip, "xl/workbook.xml", $"<workbook xmlns=""{HOJA}"" xmlns:r=""http://schemas.openxmlformats.org/officeDocument/2006/relationships""><sheets><sheet name=""Hoja1"" sheetId=""1"" r:id=""rId1""/></sheets></workbook>")
+            Escribir(zip, "xl/_rels/workbook.xml.rels", $"<Relationships xmlns=""{RELACIONES}""><Relationship Id=""rId1"" Type=""{TIPO}worksheet"" Target=""worksheets/sheet1.xml""/></Relationships>")
+            Escribir(zip, "xl/worksheets/sheet1.xml", $"<worksheet xmlns=""{HOJA}""><sheetData>{filas}</sheetData></worksheet>")
+        End Using
+        Return ruta
+    End Function
+
+    Private Sub Escribir(zip As Compression.ZipArchive, nombre As String, contenido As String)
+        Using escritor As New StreamWriter(zip.CreateEntry(nombre).Open())
+            escritor.Write(contenido)
+        End Using
+    End Sub
+End Module

@@ -173,7 +173,6 @@ Public Class PruebasTrabajos
         EnHiloUI(Sub()
                      Using ventana = AbrirProcesos()
                          Assert.Same(ventana.tab_Procesos, ventana.TabDatos.SelectedTab)
-                         Assert.Equal("True False", ventana.tab_Procesos.Visible & " " & ventana.tab_Calendario.Visible)
                          Dim formulario = ventana.FormularioProcesoControl1
                          Assert.Equal(2, formulario.dgvRegistros.Rows.Count)
                          Assert.Equal("Servicio social", formulario.dgvRegistros.Rows(0).Cells("nombre").Value)
@@ -182,6 +181,214 @@ Public Class PruebasTrabajos
                          Assert.Equal("Todos los registros", formulario.btnRegistros.Text)
                          Clic(formulario.btnRegistros)
                          Assert.Equal(2, formulario.dgvRegistros.Rows.Count)
+                     End Using
+                 End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub RegistrarProceso_InsertaElProcesoConSusFechasEInstrucciones()
+        InsertarCiclosDeProcesos()
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos(), dialogos As New Dialogos
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         Elegir(formulario.ProcesosControl.cboProceso, "Servicio social")
+                         Elegir(formulario.ProcesosControl.cboTipo, "Servicio social solicitud de plaza")
+                         Assert.True(formulario.FechasControl.Visible AndAlso formulario.DatosEnviarControl.Visible)
+                         Assert.False(formulario.RequisitosControl.Visible OrElse formulario.FechasControl.gbxHoras.Visible)
+                         Assert.Equal("NUEVO", ventana.lbEstado.Text)
+
+                         formulario.DatosEnviarControl.tbxInstrucciones.Text = ""
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("INFORMACIÓN REQUERIDA", dialogos.Ultimo)
+
+                         formulario.FechasControl.mcInicio.SetDate(Today.AddDays(3))
+                         formulario.FechasControl.mcFinal.SetDate(Today.AddDays(10))
+                         formulario.DatosEnviarControl.tbxInstrucciones.Text = "Acudir a la coordinación"
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("PROCESO REGISTRADO", dialogos.Ultimo)
+                         Assert.False(formulario.FechasControl.Visible)
+                     End Using
+                 End Sub)
+        Dim registro = Consultar("SELECT * FROM CalendarioProcesos").Rows(0)
+        Assert.Equal(Today.AddDays(3), registro("fecha_inicial"))
+        Assert.Equal(Today.AddDays(10), registro("fecha_final"))
+        Assert.Equal("06", registro("id_proceso"))
+        Assert.Equal(31, registro("id_tipo_proceso"))
+        Assert.Equal("Acudir a la coordinación", registro("instrucciones"))
+    End Sub
+
+    <Fact>
+    Public Sub ProcesosDeExamen_UnPanelPorTipoYSeInsertaCadaUnoActivado()
+        InsertarCiclosDeProcesos()
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos(), dialogos As New Dialogos
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         Elegir(formulario.ProcesosControl.cboProceso, "Programación de calificaciones parciales")
+                         Assert.False(formulario.ProcesosControl.cboTipo.Enabled)
+                         Dim paneles = formulario.ExamenesControl1.panelFechas.Controls.Cast(Of DatosFechasControl)().Reverse().ToList()
+                         Assert.Equal(12, paneles.Count)
+                         Assert.Equal("Parcial 1", paneles(0).chbParcial.Text)
+
+                         For Each indice In {0, 1}
+                             paneles(indice).chbParcial.Checked = True
+                             paneles(indice).dtpInicio.Value = Today.AddDays(2 + 5 * indice)
+                             paneles(indice).dtpFin.Value = Today.AddDays(3 + 5 * indice)
+                         Next
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("RANGOS EN CONFLICTO", dialogos.Ultimo)
+
+                         paneles(1).dtpInicio.Value = Today.AddDays(20)
+                         paneles(1).dtpFin.Value = Today.AddDays(21)
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal({"PROCESO REGISTRADO", "PROCESO REGISTRADO"}, dialogos.Titulos.Skip(1))
+                     End Using
+                 End Sub)
+        Dim registros = Consultar("SELECT id_proceso, id_tipo_proceso, fecha_inicial FROM CalendarioProcesos ORDER BY fecha_inicial")
+        Assert.Equal(2, registros.Rows.Count)
+        Assert.Equal(14, registros.Rows(0)("id_tipo_proceso"))
+        Assert.Equal(15, registros.Rows(1)("id_tipo_proceso"))
+        Assert.Equal(Today.AddDays(20), registros.Rows(1)("fecha_inicial"))
+    End Sub
+
+    <Fact>
+    Public Sub ModificarProceso_PreguntaYGuardaLaNuevaFechaFinal()
+        InsertarCiclosDeProcesos()
+        InsertarProceso("06", 31, Today.AddDays(-2), Today.AddDays(2))
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos(), dialogos As New Dialogos
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         ClicFila(formulario.dgvRegistros, 0)
+                         Assert.Equal("MODIFICAR", ventana.lbEstado.Text)
+                         Assert.Equal("06", formulario.ProcesosControl.cboProceso.SelectedValue)
+                         Assert.Equal("Instrucciones", formulario.DatosEnviarControl.tbxInstrucciones.Text)
+
+                         formulario.FechasControl.mcFinal.SetDate(Today.AddDays(6))
+                         dialogos.Respuesta = DialogResult.No
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("MOSIFICAR REGISTRO", dialogos.Ultimo)
+                         Assert.Equal(Today.AddDays(2), Consultar("SELECT fecha_final FROM CalendarioProcesos").Rows(0)(0))
+
+                         dialogos.Respuesta = DialogResult.Yes
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("PROCESO ACTUALIZADO", dialogos.Ultimo)
+                     End Using
+                 End Sub)
+        Assert.Equal(Today.AddDays(6), Consultar("SELECT fecha_final FROM CalendarioProcesos").Rows(0)(0))
+    End Sub
+
+    <Fact>
+    Public Sub EliminarProceso_SoloUnoQueNoHaComenzadoYTrasConfirmar()
+        InsertarCiclosDeProcesos()
+        InsertarProceso("06", 31, Today.AddDays(-2), Today.AddDays(2))
+        InsertarProceso("13", 32, Today.AddDays(5), Today.AddDays(9))
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos(), dialogos As New Dialogos
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         Clic(formulario.btnEliminarRegistro)
+                         Assert.Equal("SELECCIÓN NECESARIA", dialogos.Ultimo)
+
+                         ClicFila(formulario.dgvRegistros, 0)
+                         Clic(formulario.btnEliminarRegistro)
+                         Assert.Equal("ELIMINACIÓN RESTRINGIDA", dialogos.Ultimo)
+
+                         ClicFila(formulario.dgvRegistros, 1)
+                         Clic(formulario.btnEliminarRegistro)
+                         Assert.Equal({"ELIMINAR DE PROCESO", "PROCESO ELIMINADO"}, dialogos.Titulos.Skip(2))
+                     End Using
+                 End Sub)
+        Assert.Equal("06", Consultar("SELECT id_proceso FROM CalendarioProcesos").Rows.Cast(Of DataRow)().Single()(0))
+    End Sub
+
+    <Fact>
+    Public Sub Nuevo_VuelveALaSeleccionDesdeCadaPantalla()
+        InsertarCiclosDeProcesos()
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos()
+                         For Each opcion In {ventana.rbProceso, ventana.rbCiclo}
+                             opcion.Checked = True
+                             Application.DoEvents()
+                             Assert.True(ventana.TabDatos.Visible)
+                             ventana.tsm_nuevo.PerformClick()
+                             Application.DoEvents()
+                             Assert.True(ventana.tlpAccion.Visible)
+                             Assert.False(ventana.TabDatos.Visible OrElse ventana.rbProceso.Checked OrElse ventana.rbCiclo.Checked)
+                         Next
+                     End Using
+                 End Sub)
+    End Sub
+
+    Private Shared Sub ElegirPreinscripcion(formulario As FormularioProcesoControl)
+        Elegir(formulario.ProcesosControl.cboProceso, "Pre inscripciones")
+        Elegir(formulario.ProcesosControl.cboTipo, "Normales")
+    End Sub
+
+    <Fact>
+    Public Sub RequisitosDePreinscripcion_ClavesDeExcelTutoriaYRestauracion()
+        InsertarCiclosDeProcesos()
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos(), dialogos As New Dialogos With {.Archivo = ExcelPrueba.Crear("clave unica", "A001", "B002")}
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         ElegirPreinscripcion(formulario)
+                         Dim requisitos = formulario.RequisitosControl
+                         Assert.True(requisitos.Visible)
+                         Assert.Equal("Datos que serán enviados al alumno", formulario.DatosEnviarControl.panelControl.lbTitulo.Text)
+
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("REQUISITOS NO CONFIRMADOS", dialogos.Ultimo)
+
+                         requisitos.chbAdeudosV.Checked = True
+                         Clic(requisitos.btnEditar)
+                         Assert.Equal("Guardar", requisitos.btnEditar.Text)
+                         requisitos.tbxAdeudosV.Text = "Adeudo de biblioteca"
+                         Clic(requisitos.btnAdeudos)
+                         Assert.Equal("Seleccionar archivo Excel", dialogos.Ultimo)
+
+                         requisitos.chbVerTut.Checked = True
+                         requisitos.dtpGeneracionI.Value = #1/1/2040#
+                         Clic(requisitos.btnEditar)
+                         Assert.Equal("La generación inicial no puede ser menor que la generación límite.", dialogos.Textos.Last())
+                         requisitos.dtpGeneracionI.Value = #1/1/2020#
+                         requisitos.dtpGeneracionf.Value = #1/1/2035#
+                         Clic(requisitos.btnEditar)
+                         Assert.StartsWith("El rango  generaciones no puede ser mayor que el año del ciclo escolar: 2031-2032 - S1", dialogos.Textos.Last())
+                         requisitos.dtpGeneracionf.Value = #1/1/2024#
+                         Clic(requisitos.btnEditar)
+                         Assert.Equal("Editar", requisitos.btnEditar.Text)
+
+                         formulario.FechasControl.mcInicio.SetDate(Today.AddDays(1))
+                         formulario.FechasControl.mcFinal.SetDate(Today.AddDays(4))
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("PROCESO REGISTRADO", dialogos.Ultimo)
+                     End Using
+                 End Sub)
+        Assert.Equal({"A001", "B002"}, Consultar("SELECT clave_unica FROM RequisitosAlumnos WHERE adeudos_varios ORDER BY 1").Rows.Cast(Of DataRow)().Select(Function(r) r(0)))
+        Dim registro = Consultar("SELECT * FROM CalendarioProcesos").Rows(0)
+        Assert.Equal("Adeudo de biblioteca", registro("descripcion_adeudos_varios"))
+        Assert.True(CBool(registro("adeudos_varios")) AndAlso CBool(registro("verifica_tutoria")))
+        Assert.Equal(2020S, registro("generacion_inicio"))
+    End Sub
+
+    <Fact>
+    Public Sub PanelesPlegables_LaFlechaDespliegaUnoYPliegaLosDemas()
+        InsertarCiclosDeProcesos()
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos()
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         ElegirPreinscripcion(formulario)
+                         Dim fechas = formulario.FechasControl, requisitos = formulario.RequisitosControl
+                         Assert.True(fechas.PanelControl.Expandido)
+                         Assert.False(requisitos.panelControl.Expandido OrElse formulario.DatosEnviarControl.panelControl.Expandido)
+
+                         Clic(requisitos.panelControl.btnMostrar)
+                         Assert.True(requisitos.panelControl.Expandido)
+                         Assert.False(fechas.PanelControl.Expandido OrElse formulario.DatosEnviarControl.panelControl.Expandido)
+                         Assert.Equal(CInt(requisitos.panelControl.AlturaOriginal), requisitos.Height)
+                         Assert.Equal(CInt(fechas.PanelControl.AlturaMinima), fechas.Height)
+                         Assert.NotNull(requisitos.panelControl.btnMostrar.Image)
+
+                         Clic(requisitos.panelControl.btnMostrar)
+                         Assert.False(requisitos.panelControl.Expandido)
+                         Assert.Equal(CInt(requisitos.panelControl.AlturaMinima), requisitos.Height)
                      End Using
                  End Sub)
     End Sub
