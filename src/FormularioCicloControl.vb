@@ -474,6 +474,8 @@ Partial Public Class FormularioCicloControl
 
     Private Function ValidaSeleccionVacacionesAdmin() As Boolean
         Dim validar As Boolean = True
+        ' C1/C2 cycles neither show nor load admin vacations, so their selector holds no date to check.
+        If Me.FechasCiclo.CicloEscolar.EsC1OC2() Then Return validar
 
         validar = ValidarSeleccion(srcVacacionesAdmin, EnumsGlobales.LIMITE.INICIO, Me.FechasCiclo.CicloEscolar.EsS2OIntersemestral())
         If Not ValidarSeleccion(srcVacacionesAdmin, EnumsGlobales.LIMITE.FIN, Me.FechasCiclo.CicloEscolar.EsS2OIntersemestral()) Then validar = False
