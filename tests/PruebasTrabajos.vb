@@ -173,6 +173,7 @@ Public Class PruebasTrabajos
         EnHiloUI(Sub()
                      Using ventana = AbrirProcesos()
                          Assert.Same(ventana.tab_Procesos, ventana.TabDatos.SelectedTab)
+                         Assert.False(ventana.tab_Calendario.Visible)
                          Dim formulario = ventana.FormularioProcesoControl1
                          Assert.Equal(2, formulario.dgvRegistros.Rows.Count)
                          Assert.Equal("Servicio social", formulario.dgvRegistros.Rows(0).Cells("nombre").Value)
