@@ -24,8 +24,4 @@ Public Class Opcion
     Public Overrides Function GetHashCode() As Integer
         Return If(Valor, String.Empty).GetHashCode()
     End Function
-
-    Public Overrides Function ToString() As String
-        Return Mostrar
-    End Function
 End Class

@@ -110,6 +110,7 @@ Public Class PruebasTrabajos
         formulario.CicloEscolarControl1.nupAnioInicial.Value = anio
         Elegir(formulario.CicloEscolarControl1.cbPeriodo, periodo)
         MarcarFechas(formulario)
+        Elegir(formulario.cbxModalidad, "Semiescolarizada")
         Clic(formulario.btnAceptar)
     End Sub
 
@@ -133,6 +134,7 @@ Public Class PruebasTrabajos
                          ClicFila(formulario.dgvRegistros, 0)
                          Assert.Equal("MODIFICAR", ventana.lbEstado.Text)
                          Assert.False(formulario.CicloEscolarControl1.cbPeriodo.Enabled)
+                         Assert.Equal("Semiescolarizada", formulario.cbxModalidad.Text)
                          formulario.tbxLema.Text = "Lema nuevo"
                          Clic(formulario.btnAceptar)
                          Assert.Equal("CICLO ACTUALIZADO", dialogos.Ultimo)
