@@ -79,4 +79,19 @@ Public Class PruebasFormularioCiclo
                  End Sub)
         Assert.Equal(8, Consultar("SELECT * FROM CiclosEscolares").Rows.Count)
     End Sub
+
+    <Fact>
+    Public Sub CicloGuardadoFueraDeLosLimites_NoSeActualiza()
+        InsertarCiclo($"{Today.Year}-{Today.Year + 1}", "S1", Today.AddDays(-30), Today.AddDays(60), "Lema")
+        EnHiloUI(Sub()
+                     Using ventana = AbrirVentana(), dialogos As New Dialogos
+                         ventana.rbCiclo.Checked = True
+                         Application.DoEvents()
+                         ClicFila(ventana.FormularioCicloControl1.dgvRegistros, 0)
+                         Clic(ventana.FormularioCicloControl1.btnAceptar)
+                         Assert.EndsWith("INVÁLIDA", dialogos.Ultimo)
+                     End Using
+                 End Sub)
+        Assert.Equal(Today.AddDays(60), Consultar("SELECT fin_semestre FROM CiclosEscolares").Rows(0)(0))
+    End Sub
 End Class

@@ -254,16 +254,19 @@ Public Class PruebasTrabajos
     End Sub
 
     <Fact>
-    Public Sub ModificarProceso_PreguntaYGuardaLaNuevaFechaFinal()
+    Public Sub ModificarProceso_CargaFechasYHorasPreguntaYGuarda()
         InsertarCiclosDeProcesos()
-        InsertarProceso("06", 31, Today.AddDays(-2), Today.AddDays(2))
+        InsertarProceso("01", 1, Today.AddDays(-2), Today.AddDays(2))
+        Consultar("UPDATE CalendarioProcesos SET hora_inicio = 9.30, hora_final = 14")
         EnHiloUI(Sub()
                      Using ventana = AbrirProcesos(), dialogos As New Dialogos
                          Dim formulario = ventana.FormularioProcesoControl1
                          ClicFila(formulario.dgvRegistros, 0)
                          Assert.Equal("MODIFICAR", ventana.lbEstado.Text)
-                         Assert.Equal("06", formulario.ProcesosControl.cboProceso.SelectedValue)
+                         Assert.Equal("01", formulario.ProcesosControl.cboProceso.SelectedValue)
                          Assert.Equal("Instrucciones", formulario.DatosEnviarControl.tbxInstrucciones.Text)
+                         Assert.True(formulario.FechasControl.gbxHoras.Visible)
+                         Assert.Equal(New TimeSpan(9, 30, 0), formulario.FechasControl.dtpHoraI.Value.TimeOfDay)
 
                          formulario.FechasControl.mcFinal.SetDate(Today.AddDays(6))
                          dialogos.Respuesta = DialogResult.No
@@ -276,7 +279,10 @@ Public Class PruebasTrabajos
                          Assert.Equal("PROCESO ACTUALIZADO", dialogos.Ultimo)
                      End Using
                  End Sub)
-        Assert.Equal(Today.AddDays(6), Consultar("SELECT fecha_final FROM CalendarioProcesos").Rows(0)(0))
+        Dim registro = Consultar("SELECT * FROM CalendarioProcesos").Rows(0)
+        Assert.Equal(Today.AddDays(6), registro("fecha_final"))
+        Assert.Equal(9.3D, CDec(registro("hora_inicio")))
+        Assert.Equal(14D, CDec(registro("hora_final")))
     End Sub
 
     <Fact>
