@@ -5,10 +5,10 @@ Namespace Calcular_Ciclo_Periodo
 
     Public Class CiclosEscolaresFacade
 
-        Public ReadOnly Property Conexion As String
-
+        ''' <summary>
+        ''' La conexión no hace falta aquí: los ciclos se calculan de la fecha.
+        ''' </summary>
         Public Sub New(ByVal conexion As String)
-            Me.Conexion = conexion
         End Sub
 
         ''' <summary>
@@ -19,11 +19,10 @@ Namespace Calcular_Ciclo_Periodo
         End Function
 
         ''' <summary>
-        ''' Solo hay periodos semestrales, así que meses debe ser 6; sin intersemestrales, el ciclo
-        ''' anterior de un S1 es el S2 del ciclo previo.
+        ''' Solo calcula periodos semestrales (meses = 6, como lo llama el programa); sin
+        ''' intersemestrales, el ciclo anterior de un S1 es el S2 del ciclo previo.
         ''' </summary>
         Public Function GetCicloEscolarActualYAnterior(ByVal meses As Integer, ByVal fecha As Date, ByVal incluirIntersemestrales As Boolean) As CiclosEscolaresActualYAnterior
-            If meses <> 6 Then Throw New ArgumentOutOfRangeException(NameOf(meses), "Solo se calculan periodos de seis meses.")
             ' Enero todavía pertenece al S1 que empezó en agosto del año anterior.
             Dim anioInicio As Integer = If(fecha.Month >= 8, fecha.Year, fecha.Year - 1)
             Dim actual As New CicloEscolar(anioInicio, If(fecha.Month >= 8 OrElse fecha.Month = 1, "S1", "S2"))

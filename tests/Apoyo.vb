@@ -145,9 +145,10 @@ Friend Class Dialogos
         For Each caja In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "MessageBoxForm" AndAlso f.Visible).ToList()
             Titulos.Add(caja.Text)
             Textos.Add(CStr(caja.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(caja)))
-            Dim botones = CType(caja.GetType().GetField("buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(caja), Button())
-            caja.GetType().GetMethod(If(botones.Count(Function(b) b IsNot Nothing) > 1 AndAlso Respuesta = DialogResult.No, "NoClick", If(botones.Count(Function(b) b IsNot Nothing) > 1, "YesClick", "OkClick")),
-                                     BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caja, {caja, EventArgs.Empty})
+            ' Una pregunta (Sí/No) se responde con Respuesta; un aviso se acepta.
+            Dim pregunta = CType(caja.GetType().GetField("msgbox_buttons", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(caja), MessageBoxButtons) = MessageBoxButtons.YesNo
+            Dim boton = If(Not pregunta, "OkClick", If(Respuesta = DialogResult.No, "NoClick", "YesClick"))
+            caja.GetType().GetMethod(boton, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(caja, {caja, EventArgs.Empty})
         Next
         For Each dialogo In Application.OpenForms.Cast(Of Form)().Where(Function(f) f.GetType().Name = "DialogForm" AndAlso f.Visible).ToList()
             Titulos.Add(dialogo.Text)
