@@ -19,4 +19,6 @@ fi
 dotnet build src/CalendarioProcesos.vbproj -nologo -v q
 CADENA="Host=127.0.0.1;Port=5432;Database=$BD;Username=postgres;Password=postgres"
 if [ -z "${DISPLAY:-}" ]; then EJECUTAR="xvfb-run -a"; else EJECUTAR=""; fi
+# Los calendarios de Mono solo dibujan los días con Nimbus Sans (fuentes.conf).
+export FONTCONFIG_FILE="$PWD/fuentes.conf"
 MONO_IOMAP=all $EJECUTAR mono src/bin/Debug/net48/CalendarioProcesos.exe "$CADENA"

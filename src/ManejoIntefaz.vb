@@ -109,6 +109,9 @@ Public Module ManejoIntefaz
     End Sub
 
     Public Sub CambiarAlturaControl(ByVal altura As Single, ByVal control As Control)
+        ' Mono deja sin mostrar el contenido que se quedó sin altura al plegarse si recupera su tamaño
+        ' antes de desplegarse; pasar por otra altura lo vuelve a mostrar.
+        control.Height = CInt(altura) - 1
         control.Height = CInt(altura)
     End Sub
 

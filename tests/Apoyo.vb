@@ -119,6 +119,17 @@ Friend Module Ui
     Friend Sub Clic(boton As Button)
         Disparar(boton, "OnClick", EventArgs.Empty)
     End Sub
+
+    ''' <summary>
+    ''' Los controles visibles dentro del dado cuya ventana de X no está mapeada (Hwnd de Mono).
+    ''' </summary>
+    Friend Function SinMostrar(control As Control) As IEnumerable(Of String)
+        Dim hwnd = GetType(Control).Assembly.GetType("System.Windows.Forms.Hwnd")
+        Dim mapeado = Function(c As Control) CBool(hwnd.GetField("mapped", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(
+            hwnd.GetMethod("ObjectFromHandle", BindingFlags.Public Or BindingFlags.Static).Invoke(Nothing, {c.Handle})))
+        Return control.Controls.Cast(Of Control)().Where(Function(c) c.Visible).
+            SelectMany(Function(c) If(mapeado(c), SinMostrar(c), {c.Name}.Concat(SinMostrar(c)))).ToList()
+    End Function
 End Module
 
 ''' <summary>

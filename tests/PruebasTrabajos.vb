@@ -395,9 +395,13 @@ Public Class PruebasTrabajos
                          Assert.Equal(CInt(fechas.PanelControl.AlturaMinima), fechas.Height)
                          Assert.NotNull(requisitos.panelControl.btnMostrar.Image)
 
-                         Clic(requisitos.panelControl.btnMostrar)
+                         ' Fechas, plegada mientras los requisitos estaban desplegados, vuelve a mostrar su contenido.
+                         Clic(fechas.PanelControl.btnMostrar)
+                         Assert.Empty(SinMostrar(fechas))
                          Assert.False(requisitos.panelControl.Expandido)
                          Assert.Equal(CInt(requisitos.panelControl.AlturaMinima), requisitos.Height)
+                         Clic(fechas.PanelControl.btnMostrar)
+                         Assert.False(fechas.PanelControl.Expandido)
                      End Using
                  End Sub)
     End Sub
