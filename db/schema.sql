@@ -113,7 +113,8 @@ CREATE VIEW VistaCalendarioProcesos AS
            tp.nombre AS tipo_proceso, cp.id_proceso, cp.id_tipo_proceso, cp.hora_inicio, cp.hora_final,
            cp.instrucciones, cp.evaluacion_docente, cp.seguro_facultativo, cp.pago_inscripcion,
            cp.acceso_correo_jalvivio, cp.adeudos_varios, cp.procesos_varios, cp.descripcion_adeudos_varios,
-           cp.descripcion_procesos_varios, cp.actualizar_fotografia, cp.verifica_tutoria, cp.id_tipo_modalidad
+           cp.descripcion_procesos_varios, cp.actualizar_fotografia, cp.verifica_tutoria, cp.id_tipo_modalidad,
+           cp.generacion_inicio, cp.generacion_fin
     FROM CalendarioProcesos cp
     JOIN DescripcionProcesos dp ON dp.id_proceso = cp.id_proceso
     JOIN TiposProcesos tp ON tp.id_tipo_proceso = cp.id_tipo_proceso;

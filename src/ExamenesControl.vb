@@ -73,6 +73,8 @@ Public Class ExamenesControl
 
         'Inicializar los controles de fechas correspondientes a las fechas existentes para el semestre seleccionado
         Dim ind As Short = calendarios.Count
+        ' The date controls of the previous load are released before the new ones are made.
+        If ListaDfc IsNot Nothing Then ListaDfc.ForEach(Sub(dfc) dfc.Dispose())
         ListaDfc = New List(Of DatosFechasControl)
         panelFechas.Controls.Clear()
         For Each calend As Calendario In calendarios

@@ -93,7 +93,7 @@ Partial Class FechasControl
         Me.mcFinal.Name = "mcFinal"
         Me.mcFinal.TabIndex = 7
         Me.mcFinal.TitleForeColor = System.Drawing.Color.Black
-        Me.mcFinal.TodayDate = New Date(2025, 11, 3, 0, 0, 0, 0)
+        Me.mcFinal.TodayDate = Date.Today
         Me.mcFinal.TrailingForeColor = System.Drawing.Color.DarkGray
         '
         'lbFechaF
@@ -235,7 +235,7 @@ Partial Class FechasControl
         Me.mcInicio.Name = "mcInicio"
         Me.mcInicio.TabIndex = 6
         Me.mcInicio.TitleForeColor = System.Drawing.Color.Black
-        Me.mcInicio.TodayDate = New Date(2025, 11, 3, 0, 0, 0, 0)
+        Me.mcInicio.TodayDate = Date.Today
         Me.mcInicio.TrailingForeColor = System.Drawing.Color.DarkGray
         '
         'lbFechaI

@@ -9,7 +9,7 @@ Partial Public Class FormularioCicloControl
     Private conModalidad As Boolean
     ''' <summary>
     ''' Cache for the grid and the duplicate-cycle check. It is refreshed only by
-    ''' CargarInformacionRegistrada, and saving does not reload it.
+    ''' CargarInformacionRegistrada, which a successful save also runs.
     ''' </summary>
     Private dtCiclosEscolares As DataTable
 
@@ -195,39 +195,43 @@ Partial Public Class FormularioCicloControl
             registroExitoso = ModificacionCiclo()
         End If
 
-        ' The form is cleared only when the save helper returns True.
-        If registroExitoso Then LimpiarFormulario()
+        ' The form is cleared and the grid reloaded only when the save helper returns True.
+        If registroExitoso Then
+            LimpiarFormulario()
+            CargarInformacionRegistrada()
+        End If
     End Sub
 
     Private Function InsercionCicloNuevo() As Boolean
-        ' Codes: -1 and 1 are errors, 0 means the cycle exists (returns True, clearing the form),
-        ' 2 means success (returns False, keeping the form). Other codes return False silently.
+        ' Codes: -1 and 1 are errors, 0 means the cycle exists (returns False, keeping the form),
+        ' 2 means success (returns True, clearing the form). Other codes return False silently.
         Select Case ConsultasSQL.InsertaCicloEscolar(Me.FechasCiclo)
             Case -1, 1
                 Mensajes.MensajeError("Ocurrió un error al intentar registrar el ciclo escolar. Por favor, intentelo de nuevo.")
                 Return False
             Case 0
                 Mensajes.MensajeAviso("El ciclo escolar que desea registrar ya existe.", "CICLO EXISTENTE")
-                Return True
+                Return False
             Case 2
                 Mensajes.MensajeInformacion("El ciclo escolar fué registrado correctamente", "CICLO REGISTRADO")
-                Return False
+                Return True
         End Select
         Return False
     End Function
 
     Private Function ModificacionCiclo() As Boolean
-        ' Only -1, 0 and 2 are handled. Any other code returns False without a message.
+        ' Only -1, 0 and 2 are handled, and only 2 (success) returns True. Any other code returns
+        ' False without a message.
         Select Case CShort(ConsultasSQL.ModificaCicloEscolar(Me.FechasCiclo))
             Case -1
                 Mensajes.MensajeError("Ocurrió un error al intentar modificar el ciclo escolar. Por favor, intentelo de nuevo.")
                 Return False
             Case 0
                 Mensajes.MensajeAviso("El ciclo escolar que desea registrar ya existe.", "CICLO INEXISTENTE")
-                Return True
+                Return False
             Case 2
                 Mensajes.MensajeInformacion("El ciclo escolar fué actualizado correctamente", "CICLO ACTUALIZADO")
-                Return False
+                Return True
         End Select
         Return False
     End Function

@@ -355,6 +355,7 @@ Public Class FormularioProcesoControl
                                         New RequisitoVario(CBool(registro("adeudos_varios")), CStr(registro("Descripcion_adeudos_varios"))),
                                         New RequisitoVario(CBool(registro("procesos_varios")), CStr(registro("Descripcion_procesos_varios"))),
                                         CBool(registro("Actualizar_fotografia")), CBool(registro("Verifica_tutoria")), CShort(registro("id_tipo_modalidad")))
+            requisitos.VerificacionTutoria = New RequisitoTutoria(CBool(registro("Verifica_tutoria")), CShort(registro("generacion_inicio")), CShort(registro("generacion_fin")))
         End If
 
         Calendarios = New List(Of Calendario) From {New Calendario(CLng(registro("id")), proceso, requisitos, instrucciones, rango)}

@@ -66,7 +66,15 @@ Public Class PanelControl
         End Set
     End Property
 
+    ''' <summary>
+    ''' The old header goes before the new one is built; the title and the arrow keep the panel's
+    ''' state.
+    ''' </summary>
     Public Sub ReinitializeComponents()
+        Dim titulo As String = lbTitulo.Text
+        tlpEncabezado.Dispose()
         InitializeComponent()
+        CambiarTitulo(titulo)
+        If Not Expandido Then btnMostrar.Image = My.Resources.arrow_down_png
     End Sub
 End Class

@@ -89,18 +89,18 @@ Public Class ProcesosControl
     End Sub
     Private Sub CboDetalleMeses_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboDetalleMeses.SelectionChangeCommitted
         Dim opcionMes = CType(cboDetalleMeses.SelectedItem, Opcion)
-        Dim opcionMesSiguiente As Opcion
+        Dim opcionMesSiguiente As Opcion = Nothing
         Dim cicloActual As CicloEscolar
-        Dim cicloSiguiente As CicloEscolar
+        Dim cicloSiguiente As CicloEscolar = Nothing
 
         RaiseEvent MostrarPaneles(False)
         If (opcionMes.SinSeleccion) Then
             Me.Inicializar()
             Exit Sub
         End If
-        ' The item after the selected one is passed as the second cycle, so the selected option
-        ' must not be the last in the list, or Items throws.
-        opcionMesSiguiente = CType(cboDetalleMeses.Items(cboDetalleMeses.SelectedIndex + 1), Opcion)
+        ' The item after the selected one is passed as the second cycle; the last in the list has
+        ' none, and Nothing is passed.
+        If cboDetalleMeses.SelectedIndex + 1 < cboDetalleMeses.Items.Count Then opcionMesSiguiente = CType(cboDetalleMeses.Items(cboDetalleMeses.SelectedIndex + 1), Opcion)
 
         ManejoIntefaz.HabilitarControles(True, cboProceso, cboTipo)
         Me.MesSeleccionado = opcionMes.Valor
@@ -108,7 +108,7 @@ Public Class ProcesosControl
         ManejoIntefaz.HabilitarControles(True, cboProceso, cboTipo)
         Me.LimpiarSeleccionProcesos()
         cicloActual = Me.GenerarCiclo(opcionMes)
-        cicloSiguiente = Me.GenerarCiclo(opcionMesSiguiente)
+        If opcionMesSiguiente IsNot Nothing Then cicloSiguiente = Me.GenerarCiclo(opcionMesSiguiente)
         RaiseEvent CicloCambiado(cicloActual, cicloSiguiente)
     End Sub
     Private Sub CboProceso_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboProceso.SelectionChangeCommitted

@@ -59,6 +59,9 @@ Public Class RequisitosControl
         LimpiarCheckboxes({chbPagInsc, chbProcesosV, chbAdeudosV, chbSegFac, chbCorreoJALVIVIO, chbActFot, chbVerTut, chbMantenimiento, chbEvalDoc})
         LimpiarDateTimePickers(New DateTimePicker() {dtpGeneracionf, dtpGeneracionI})
         LimpiarTextoControles(New Control() {tbxProcesosV, tbxAdeudosV})
+        ' A new record starts with no student lists, not the ones of an earlier record.
+        AlumnosAdeudosVarios = New List(Of String)
+        AlumnosProcesosVarios = New List(Of String)
         HabilitarControles(True, btnEditar)
         panelControl.Expandido = expandido
     End Sub
@@ -74,6 +77,14 @@ Public Class RequisitosControl
         tbxProcesosV.Text = requisitos.ProcesosVarios.Descripcion
         tbxAdeudosV.Text = requisitos.AdeudosVarios.Descripcion
         chbVerTut.Checked = requisitos.VerificacionTutoria.Activo
+        ' Generations are stored only with a tutoring range; without one the pickers keep theirs.
+        If requisitos.VerificacionTutoria.generacionInicio > 0 Then
+            dtpGeneracionI.Value = New Date(requisitos.VerificacionTutoria.generacionInicio, 1, 1)
+            dtpGeneracionf.Value = New Date(requisitos.VerificacionTutoria.generacionFin, 1, 1)
+        End If
+        ' The loaded student lists are kept until a file button loads others.
+        AlumnosAdeudosVarios = requisitos.AdeudosVarios.ClavesAlumnos
+        AlumnosProcesosVarios = requisitos.ProcesosVarios.ClavesAlumnos
         HabilitarControles(True, btnEditar)
         MostrarControl(True, chbMantenimiento)
         ' Leaving the form in view mode disables the options until Editar is pressed.
@@ -97,8 +108,8 @@ Public Class RequisitosControl
         ElseIf Not ValidarVerificacionTutoria(verificacionTutoria) Then
             Return False
         Else
-            ' Passes whatever list the matching button last loaded, or Nothing if no file was
-            ' chosen since the control was created.
+            ' Passes the list that the matching button last loaded, or the one that the record
+            ' was initialized or loaded with.
             Dim adeudosVarios As New RequisitoVario(chbAdeudosV.Checked, tbxAdeudosV.Text, AlumnosAdeudosVarios)
             Dim procesosVarios As New RequisitoVario(chbProcesosV.Checked, tbxProcesosV.Text, AlumnosProcesosVarios)
             Dim requisitos As New Requisitos(chbEvalDoc.Checked, chbSegFac.Checked, chbPagInsc.Checked, chbCorreoJALVIVIO.Checked, adeudosVarios, procesosVarios, chbActFot.Checked, verificacionTutoria, chbMantenimiento.Checked)
@@ -169,14 +180,15 @@ Public Class RequisitosControl
     End Function
 
     Private Function AbrirExcelClaves() As String
-        Dim openFileDialog As New OpenFileDialog()
-        openFileDialog.Title = "Seleccionar archivo Excel"
-        openFileDialog.Filter = "Archivos Excel (*.xlsx;*.xls)|*.xlsx;*.xls"
-        openFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
+        Using openFileDialog As New OpenFileDialog()
+            openFileDialog.Title = "Seleccionar archivo Excel"
+            openFileDialog.Filter = "Archivos Excel (*.xlsx;*.xls)|*.xlsx;*.xls"
+            openFileDialog.InitialDirectory = Environment.GetFolderPath(Environment.SpecialFolder.Personal)
 
-        If openFileDialog.ShowDialog() = DialogResult.OK Then
-            Return openFileDialog.FileName
-        End If
+            If openFileDialog.ShowDialog() = DialogResult.OK Then
+                Return openFileDialog.FileName
+            End If
+        End Using
 
         Return ""
     End Function

@@ -348,8 +348,8 @@ Public Module ValidadorFechas
 
         Dim registroSobrepuesto As DataRow
 
-        ' Only the first conflicting row is examined. If that pair is one of those allowed below,
-        ' the method returns True without looking at other conflicting rows.
+        ' The first conflicting row is examined. If that pair is one of those allowed below, the
+        ' remaining rows are checked in the same way.
         registroSobrepuesto = ObtenerProcesoSobrepuesto(proceso, rango, DTRegistros)
 
         If registroSobrepuesto Is Nothing Then
@@ -365,7 +365,9 @@ Public Module ValidadorFechas
              proceso.Tipo <> procesoRegistroSobrepuesto.Tipo)
 
         If permiteSuper Then
-            Return True
+            Dim restantes As DataTable = DTRegistros.Copy()
+            restantes.Rows.RemoveAt(DTRegistros.Rows.IndexOf(registroSobrepuesto))
+            Return ValidarProcesoNoSobrepuesto(proceso, rango, restantes)
         Else
             Dim rangoRegistro As RangoFechas
             rangoRegistro = New RangoFechas(registroSobrepuesto.Item("fecha_inicial").ToString, registroSobrepuesto.Item("fecha_final").ToString)
@@ -385,13 +387,15 @@ Public Module ValidadorFechas
             Return Nothing
         End If
 
-        ' A row conflicts when the new start date or end date falls inside its stored range and
-        ' PermiteSuperposicion does not exempt the pair.
+        ' A row conflicts when the new start date or end date falls inside its stored range, or its
+        ' start falls inside the new range, and PermiteSuperposicion does not exempt the pair. A
+        ' process without an end date is only its start day.
         Dim registroSobrepuesto = From r As DataRow In DTRegistros.Rows
                                   Let rn = New RangoFechas(r.Item("fecha_inicial").ToString, r.Item("fecha_final").ToString)
                                   Let p = New Proceso(CLng(r.Item("id")),
                                       CInt(r.Item("id_proceso").ToString), CInt(r.Item("id_tipo_proceso").ToString))
-                                  Let fechaEnRango = rn.FechaEntreRango(rango.FechaInicio) OrElse rn.FechaEntreRango(rango.FechaFin.Value)
+                                  Let fechaEnRango = rn.FechaEntreRango(rango.FechaInicio) OrElse (proceso.HayFechaFin AndAlso
+                                      (rn.FechaEntreRango(rango.FechaFin.Value) OrElse rango.FechaEntreRango(rn.FechaInicio)))
                                   Where fechaEnRango AndAlso Not PermiteSuperposicion(p, proceso)
                                   Select r
 
@@ -469,8 +473,8 @@ Public Module ValidadorFechas
 
         Dim validity As Boolean
 
-        ' With no records at all, an application passes without any solicitation.
-        If DTRegistros Is Nothing OrElse DTRegistros.Rows.Count = 0 Then
+        ' Without a table there is nothing to check; an empty one has no solicitation.
+        If DTRegistros Is Nothing Then
             Return True
         End If
 
@@ -699,12 +703,13 @@ Public Module ValidadorFechas
         Dim procesos = From r In DTRegistros.AsEnumerable
                        Let p = New Proceso(CLng(r.Item("id")), CInt(r.Item("id_proceso")), CInt(r.Item("id_tipo_proceso")))
                        Where p.Proc = proceso.Proc AndAlso
-                       p.Tipo = proceso.Tipo
+                       p.Tipo = proceso.Tipo AndAlso p.Id <> proceso.Id
                        Select r
 
 
         ' There must be more regularization applications than existing programmings of this Proc
-        ' and Tipo. For example, 2 applications with 1 programming pass, but 2 with 2 fail.
+        ' and Tipo, leaving out the one being edited. For example, 2 applications with 1
+        ' programming pass, but 2 with 2 fail.
         countProcesos = procesos.Count
 
         If rangosSup.Count = 0 Then

@@ -73,6 +73,9 @@ Public Class PruebasTrabajos
                          formulario.tbxLema.Text = "Por una humanidad culta"
                          Clic(formulario.btnAceptar)
                          Assert.Equal("CICLO REGISTRADO", dialogos.Ultimo)
+                         ' Guardado: el formulario se limpia y la tabla muestra el ciclo nuevo.
+                         Assert.False(formulario.tbxLema.Enabled)
+                         Assert.Equal(1, formulario.dgvRegistros.Rows.Count)
                      End Using
                  End Sub)
         Dim ciclo = Consultar("SELECT ce.*, mi.id_tipo_modalidad FROM CiclosEscolares ce JOIN ModalidadInscripciones mi USING (clave_ciclo_escolar, periodo)").Rows(0)
@@ -94,6 +97,14 @@ Public Class PruebasTrabajos
                          Elegir(control.cbPeriodo, "S2")
                          Assert.Equal("CICLO EXISTENTE", dialogos.Ultimo)
                          Assert.Equal(0, control.cbPeriodo.SelectedIndex)
+
+                         ' Registrado por otro después de abrir la pantalla: el aviso llega al guardar y el formulario se queda.
+                         Elegir(control.cbPeriodo, "S1")
+                         InsertarCiclo("2025-2026", "S1", #8/1/2025#, #1/31/2026#)
+                         MarcarFechas(ventana.FormularioCicloControl1)
+                         Clic(ventana.FormularioCicloControl1.btnAceptar)
+                         Assert.Equal({"CICLO EXISTENTE", "CICLO EXISTENTE"}, dialogos.Titulos)
+                         Assert.True(ventana.FormularioCicloControl1.tbxLema.Enabled)
                      End Using
                  End Sub)
     End Sub
@@ -138,6 +149,9 @@ Public Class PruebasTrabajos
                          formulario.tbxLema.Text = "Lema nuevo"
                          Clic(formulario.btnAceptar)
                          Assert.Equal("CICLO ACTUALIZADO", dialogos.Ultimo)
+                         Assert.Equal("Guardar registro", formulario.btnAceptar.Text)
+                         ClicFila(formulario.dgvRegistros, 0)
+                         Assert.Equal("Lema nuevo", formulario.tbxLema.Text)
                      End Using
                  End Sub)
         Assert.Equal("Lema nuevo", Consultar("SELECT lema_semestre FROM CiclosEscolares WHERE periodo = @p0", siguiente.Item2).Rows(0)(0))
@@ -184,6 +198,10 @@ Public Class PruebasTrabajos
                          Assert.Equal("Todos los registros", formulario.btnRegistros.Text)
                          Clic(formulario.btnRegistros)
                          Assert.Equal(2, formulario.dgvRegistros.Rows.Count)
+
+                         ' El último ciclo de la lista no tiene otro después.
+                         Elegir(formulario.ProcesosControl.cboDetalleMeses, "2030-2031/S2")
+                         Assert.Equal(0, formulario.dgvRegistros.Rows.Count)
                      End Using
                  End Sub)
     End Sub
@@ -368,10 +386,29 @@ Public Class PruebasTrabajos
                          formulario.FechasControl.mcFinal.SetDate(Today.AddDays(4))
                          Clic(formulario.btnAceptar)
                          Assert.Equal("PROCESO REGISTRADO", dialogos.Ultimo)
+                         Assert.Equal({"A001", "B002"}, Consultar("SELECT clave_unica FROM RequisitosAlumnos WHERE adeudos_varios ORDER BY 1").Rows.Cast(Of DataRow)().Select(Function(r) r(0)))
+
+                         ' Otra preinscripción sin archivo de claves no usa las de la anterior.
+                         Elegir(formulario.ProcesosControl.cboDetalleMeses, "2031-2032/S1")
+                         Elegir(formulario.ProcesosControl.cboProceso, "Pre inscripciones")
+                         Elegir(formulario.ProcesosControl.cboTipo, "Solicitudes extemporáneas")
+                         requisitos.chbAdeudosV.Checked = True
+                         requisitos.tbxAdeudosV.Text = "Otro adeudo"
+                         Clic(requisitos.btnEditar)
+                         formulario.FechasControl.mcInicio.SetDate(Today.AddDays(6))
+                         formulario.FechasControl.mcFinal.SetDate(Today.AddDays(8))
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("PROCESO REGISTRADO", dialogos.Ultimo)
+                         Assert.Empty(Consultar("SELECT clave_unica FROM RequisitosAlumnos WHERE adeudos_varios").Rows)
+
+                         ' La primera, cargada de nuevo, muestra sus generaciones de tutoría.
+                         Elegir(formulario.ProcesosControl.cboDetalleMeses, "2031-2032/S1")
+                         ClicFila(formulario.dgvRegistros, 0)
+                         Assert.Equal(2020, requisitos.dtpGeneracionI.Value.Year)
+                         Assert.Equal(2024, requisitos.dtpGeneracionf.Value.Year)
                      End Using
                  End Sub)
-        Assert.Equal({"A001", "B002"}, Consultar("SELECT clave_unica FROM RequisitosAlumnos WHERE adeudos_varios ORDER BY 1").Rows.Cast(Of DataRow)().Select(Function(r) r(0)))
-        Dim registro = Consultar("SELECT * FROM CalendarioProcesos").Rows(0)
+        Dim registro = Consultar("SELECT * FROM CalendarioProcesos ORDER BY fecha_inicial").Rows(0)
         Assert.Equal("Adeudo de biblioteca", registro("descripcion_adeudos_varios"))
         Assert.True(CBool(registro("adeudos_varios")) AndAlso CBool(registro("verifica_tutoria")))
         Assert.Equal(2020S, registro("generacion_inicio"))
@@ -402,6 +439,13 @@ Public Class PruebasTrabajos
                          Assert.Equal(CInt(requisitos.panelControl.AlturaMinima), requisitos.Height)
                          Clic(fechas.PanelControl.btnMostrar)
                          Assert.False(fechas.PanelControl.Expandido)
+
+                         ' Rehecho plegado: un solo encabezado, con su título, y la flecha lo despliega.
+                         fechas.PanelControl.ReinitializeComponents()
+                         Assert.Equal(1, fechas.PanelControl.Controls.Count)
+                         Assert.Equal("Fechas", fechas.PanelControl.lbTitulo.Text)
+                         Clic(fechas.PanelControl.btnMostrar)
+                         Assert.True(fechas.PanelControl.Expandido)
                      End Using
                  End Sub)
     End Sub

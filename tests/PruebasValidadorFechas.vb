@@ -11,8 +11,9 @@ Public Class PruebasValidadorFechas
     ''' </summary>
     Private Shared Function Validar(proceso As Proceso, inicio As Integer, fin As Integer, Optional registros As DataTable = Nothing,
                                     Optional estado As EnumsGlobales.EDO_SISTEMA = EnumsGlobales.EDO_SISTEMA.NUEVO,
-                                    Optional respuesta As DialogResult = DialogResult.Yes, Optional horas As Tuple(Of Integer, Integer) = Nothing) As String
-        Dim rango As New RangoFechas(Today.AddDays(inicio), Today.AddDays(fin))
+                                    Optional respuesta As DialogResult = DialogResult.Yes, Optional horas As Tuple(Of Integer, Integer) = Nothing,
+                                    Optional sinFin As Boolean = False) As String
+        Dim rango As New RangoFechas(Today.AddDays(inicio), If(sinFin, Nothing, CType(Today.AddDays(fin), Date?)))
         If horas IsNot Nothing Then
             rango.HoraInicio = Today.AddHours(horas.Item1)
             rango.Horafin = Today.AddHours(horas.Item2)
@@ -101,8 +102,16 @@ Public Class PruebasValidadorFechas
         Dim titulo As New Proceso(ID.TITULOS, TIPO.APLICACION)
         Assert.Equal("PROCESO EXISTENTE", Validar(titulo, 5, 8, Registros({4, 4, 0, 6}, {4, 6, 30, 31})))
         Assert.Equal("", Validar(titulo, 8, 9, Registros({4, 4, 0, 6}, {4, 6, 30, 31})))
+        ' El rango nuevo contiene por completo el de un registro.
+        Assert.Equal("PROCESO EXISTENTE", Validar(titulo, 8, 40, Registros({4, 4, 0, 6}, {4, 6, 30, 31})))
+        ' Sin fecha de fin (cargado para modificar), solo cuenta su día de inicio.
+        Dim estatus As New Proceso(ID.DEFINICION_ESTATUS_ALUMNO, TIPO.DEFINICION_ESTATUS_ALUMNO)
+        Assert.Equal("", Validar(estatus, 20, 0, Registros({6, 31, 0, 1}), EnumsGlobales.EDO_SISTEMA.MODIFICAR, sinFin:=True))
         Dim captura As New Proceso(ID.CAPTURA_CALIF_PARCIALES, TIPO.PARCIAL1)
         Assert.Equal("", Validar(captura, 5, 8, Registros({10, 14, 0, 10})))
+        ' Una captura de otro tipo puede compartir fechas, pero otra del mismo tipo después de ella no.
+        Dim capturaFinal As New Proceso(ID.CAPTURA_CALIF_FINALES, TIPO.ORDINARIO)
+        Assert.Equal("PROCESO EXISTENTE", Validar(capturaFinal, 20, 21, Registros({11, 27, 0, 1}, {9, 28, 19, 22}, {9, 27, 20, 23})))
     End Sub
 
     <Fact>
@@ -145,5 +154,8 @@ Public Class PruebasValidadorFechas
         Assert.Equal("PROCESO INVÁLIDO", Validar(regularizacion, 20, 21, Registros({3, 6, 60, 70})))
         Assert.Equal("", Validar(regularizacion, 20, 21, Registros({3, 6, 19, 25})))
         Assert.Equal("PROCESO INVÁLIDO", Validar(regularizacion, 20, 21, Registros({3, 6, 19, 25}, {11, 30, 50, 51})))
+        ' Al modificar la única programación, ella misma no cuenta.
+        Dim editada As New Proceso(101, ID.PROGRAMACION_CALIF_FINALES, TIPO.REGU)
+        Assert.Equal("", Validar(editada, 20, 21, Registros({3, 6, 19, 25}, {11, 30, 20, 21}), EnumsGlobales.EDO_SISTEMA.MODIFICAR))
     End Sub
 End Class
