@@ -84,7 +84,7 @@ Public Class CicloEscolarNuevo
     ''' </summary>
     Public Function EsCicloAnteriorA(ByVal cicloEscolar As CicloEscolarNuevo) As Boolean
         If Me.Periodo = "S2" AndAlso cicloEscolar.Periodo = "S1" Then
-            Return Me.Ciclo = String.Format("{0}-{1}", cicloEscolar.AnioInicio - 1, CStr(cicloEscolar.AnioFin - 1))
+            Return Me.Ciclo = String.Format("{0}-{1}", cicloEscolar.AnioInicio - 1, cicloEscolar.AnioFin - 1)
         ElseIf Me.Periodo = "S1" AndAlso cicloEscolar.Periodo = "S2" Then
             Return Me.Ciclo = cicloEscolar.Ciclo
         Else

@@ -29,7 +29,7 @@ Friend Module ConsultasSQL
         Return _consultor.Ejecutar(sentencia_sql, False, Enumeradores.TipoResultado.DataTable, Nothing)
     End Function
 
-    Public Function ObtenerTiposProcesos(proceso As Calendario_Procesos.EnumsGlobales.ID_PROCESOS) As DataTable
+    Public Function ObtenerTiposProcesos(proceso As EnumsGlobales.ID_PROCESOS) As DataTable
         ' The enum value is padded to two digits to fit the stored codes, so 2 becomes "02".
         Dim parametros As New Dictionary(Of String, Object) From {
                     {"@proceso", CInt(proceso).ToString("D2")}
@@ -205,7 +205,7 @@ Friend Module ConsultasSQL
 
 
     Function ModificaCalendarioProcesos(Calendario As Calendario, cicloEscolar As Calcular_Ciclo_Periodo.CicloEscolar) As Int16
-        Dim sp_nombre As String = ("Modifica_CalendarioProcesos3")
+        Dim sp_nombre As String = "Modifica_CalendarioProcesos3"
         ' Only the new end date is sent. The start date cannot change through this call.
         Dim parametros As New Dictionary(Of String, Object) From {{"@fecha_final_nueva", Calendario.RangoFechas.FechaFin},
                                     {"@id", Calendario.id},
@@ -308,9 +308,7 @@ Friend Module ConsultasSQL
                                     WHERE CE.periodo = MI.periodo
                                     ORDER BY CE.clave_ciclo_escolar + '-' + CE.periodo DESC"
 
-        ' With no declared return type the result is Object, so the cast only fixes the runtime
-        ' type for callers.
-        Return CType(_consultor.Ejecutar(sentencia_sql, False, Enumeradores.TipoResultado.DataTable, Nothing), DataTable)
+        Return _consultor.Ejecutar(sentencia_sql, False, Enumeradores.TipoResultado.DataTable, Nothing)
     End Function
 
     Public Function InsertaCicloEscolar(fechasCiclo As FechasCiclo) As Int16

@@ -4,8 +4,8 @@ Public Class DatosEnviarControl
 
     Public Event PanelActivado(sender As Object)
 
-    Private ReadOnly TextoSolicitud As Object = "Datos que serán enviados al alumno"
-    Private ReadOnly TextoNormal As Object = "Descripción del proceso"
+    Private ReadOnly TextoSolicitud As String = "Datos que serán enviados al alumno"
+    Private ReadOnly TextoNormal As String = "Descripción del proceso"
 
     Private Sub DatosEnviarControl_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim proceso As New Proceso
@@ -18,16 +18,16 @@ Public Class DatosEnviarControl
     Public Sub InicializarPanelControl()
         ' Me.Height is taken as the height restored on expand, so call this while the control is
         ' at full height.
-        Me.panelControl.Inicializar(CStr(TextoNormal), Me.Height)
+        Me.panelControl.Inicializar(TextoNormal, Me.Height)
         AddHandler Me.panelControl.ExpandiPanel, AddressOf AjustarAltura
     End Sub
 
     'inicializar el panel : 
     Public Sub Inicializar(ByVal expandido As Boolean, ByVal proceso As Proceso)
         If proceso.EsProcesoDePreinscripcion And proceso.EsTipoSolicitud Then
-            Me.panelControl.CambiarTitulo(CStr(TextoSolicitud))
+            Me.panelControl.CambiarTitulo(TextoSolicitud)
         Else
-            Me.panelControl.CambiarTitulo(CStr(TextoNormal))
+            Me.panelControl.CambiarTitulo(TextoNormal)
         End If
         Me.tbxInstrucciones.Text = proceso.InstruccionesDefault()
         Me.panelControl.Expandido = expandido

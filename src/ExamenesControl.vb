@@ -52,8 +52,7 @@ Public Class ExamenesControl
     Private Sub AjustarAltura()
         Dim AlturaPanelFecha As Integer = 0
         For Each Ctrl As DatosFechasControl In ListaDfc
-            Dim row = (Ctrl.Height + Ctrl.Margin.Vertical) + (panelFechas.Padding.Vertical)
-            AlturaPanelFecha += row
+            AlturaPanelFecha += Ctrl.Height + Ctrl.Margin.Vertical + panelFechas.Padding.Vertical
         Next
 
         ' Example: two 168-high controls with no margin or padding give 336 + 10 = 346.
@@ -72,7 +71,6 @@ Public Class ExamenesControl
     Public Sub CargarFechas(calendarios As List(Of Calendario))
 
         'Inicializar los controles de fechas correspondientes a las fechas existentes para el semestre seleccionado
-        Dim ind As Short = calendarios.Count
         ' The date controls of the previous load are released before the new ones are made.
         If ListaDfc IsNot Nothing Then ListaDfc.ForEach(Sub(dfc) dfc.Dispose())
         ListaDfc = New List(Of DatosFechasControl)

@@ -6,7 +6,6 @@ Public Class FCalendarioProcesos
     Private proceso As Proceso
     Private cicloEscolarActual As CicloEscolar
     Private cicloEscolarAnterior As CicloEscolar
-    Private ReadOnly _ciclosEscolaresFacade As CicloEscolar
 
     ''' <summary>
     ''' Sets the shared connection before ObtenerCicloEscolar, which reads ConsultasSQL.Conexion.
@@ -59,7 +58,7 @@ Public Class FCalendarioProcesos
         estado.Id = idEstado
         ManejoIntefaz.AsignarColorLabel(lbEstado, estado)
 
-        ManejoIntefaz.ActivaTabxIndice(TabDatos, CShort(proceso.ModoPantalla))
+        ManejoIntefaz.ActivaTabxIndice(TabDatos, proceso.ModoPantalla)
     End Sub
 
     Private Sub RbProceso_CheckedChanged(sender As Object, e As EventArgs) Handles rbProceso.CheckedChanged

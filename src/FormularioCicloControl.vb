@@ -567,7 +567,6 @@ Partial Public Class FormularioCicloControl
         ' day=4, month=6, k=0, p=5, q=0. That gives month=123\31=3 and day=(123 Mod 31)+1=31, so
         ' Sunday 31 March 2024.
         Dim a, b, c, d, e, m, n, day, month As Integer
-        Dim pascua As Date
         a = anio Mod 19
         b = anio \ 100
         c = anio Mod 100
@@ -582,8 +581,7 @@ Partial Public Class FormularioCicloControl
         Dim q As Integer = (a + 11 * day + 22 * p) \ 451
         month = (day + p - 7 * q + 114) \ 31
         day = ((day + p - 7 * q + 114) Mod 31) + 1
-        pascua = New DateTime(anio, month, day)
-        Return pascua
+        Return New DateTime(anio, month, day)
     End Function
 
     Private Function CasosFacultades(fecha As Date, selector As EnumsGlobales.SELECTOR) As Date
@@ -605,15 +603,14 @@ Partial Public Class FormularioCicloControl
     ''' so the result is Friday 2024-06-21. A Saturday lands 6 days later.
     ''' </summary>
     Private Function CalculaFinCursosVerano(fechaInicio As DateTime) As DateTime
-        Dim fechaJueves, fechaSemanaN As DateTime
+        Dim fechaJueves As DateTime
 
         ' Se suman dos semanas a la fecha de inicio
         fechaJueves = fechaInicio.AddDays(14)
         ' Calcula los días a sumar para llegar al viernes
         Dim diasASumar As Integer = (5 - CInt(fechaJueves.DayOfWeek) + 7) Mod 7
         ' Añade los días a la fecha calculada
-        fechaSemanaN = fechaJueves.AddDays(diasASumar)
-        Return fechaSemanaN
+        Return fechaJueves.AddDays(diasASumar)
     End Function
 
     ' Ajuste del atributo modalidadInscripcion

@@ -205,10 +205,6 @@ Public Class ProcesosControl
 
 #Region "FUNCIONES PUBLICAS"
     Public Function ValidarSeleccion() As Boolean
-        Dim seleccionIncompleta As Boolean = False
-        Dim controles As New List(Of ComboBox)
-        controles.Add(cboProceso)
-        controles.Add(cboTipo)
         If (Not Me.ElProcesoFueSeleccionado()) Then
             Mensajes.MensajeAviso("Por favor, seleccione un proceso", "SELECCIÓN REQUERIDA")
             Return False

@@ -104,7 +104,7 @@ Public Module ValidadorFechas
     Private Function ValidarFecha(fecha As Date, nombre As String, tipoFecha As String, esRegistroNuevo As Boolean) As Boolean
         Dim validity As Boolean
         ' Date.Today has no time part, so a date falling today passes.
-        Dim fechaActual = CDate(Date.Today)
+        Dim fechaActual = Date.Today
 
         validity = Not (esRegistroNuevo AndAlso (fecha < fechaActual))
 
@@ -239,7 +239,7 @@ Public Module ValidadorFechas
         ' Today counts if it is a working day, and the count stops on the day that completes it.
         ' With no vacation in the way, seven working days from a Monday end on the Tuesday of the
         ' next week. So starts up to eight calendar days ahead pass.
-        fechaMaxVal = SumarDiasHabilesSinVacaciones(CDate(Date.Today), diasValidos, RangoVacacionesEntreCiclos)
+        fechaMaxVal = SumarDiasHabilesSinVacaciones(Date.Today, diasValidos, RangoVacacionesEntreCiclos)
 
         validity = rango.FechaInicio <= fechaMaxVal
 
