@@ -105,14 +105,13 @@ Public Class FCalendarioProcesos
         ' This needs a current school year to have been found at construction.
         Dim cicloEscolarNuevo = New CicloEscolarNuevo(cicloEscolarActual.Ciclo, cicloEscolarActual.Periodo)
         FormularioCicloControl1.Inicializar(cicloEscolarNuevo)
-        ' Index 0 is the Calendario tab, 1 the Procesos tab.
-        ManejoIntefaz.ActivaTabxIndice(TabDatos, 0)
+        ManejoIntefaz.ActivaTabxIndice(TabDatos, EnumsGlobales.MODOPANTALLA.CICLOS)
     End Sub
 
     Private Sub ModoPantallaProcesos()
         ManejoIntefaz.MostrarControl(False, tlpAccion)
         FormularioProcesoControl1.Inicializar(cicloEscolarActual, cicloEscolarAnterior)
-        ManejoIntefaz.ActivaTabxIndice(TabDatos, 1)
+        ManejoIntefaz.ActivaTabxIndice(TabDatos, EnumsGlobales.MODOPANTALLA.PROCESO)
     End Sub
 
 End Class

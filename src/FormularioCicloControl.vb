@@ -88,7 +88,7 @@ Partial Public Class FormularioCicloControl
         Facultad = ConsultasSQL.ConsultaFacultad()
         If String.IsNullOrEmpty(Facultad) Then Throw New OperationCanceledException("No se pudo obtener la facultad. Por favor, intentelo de nuevo.")
         ' Only these faculty codes show the enrolment-modality selector and store its value.
-        Me.conModalidad = {"015", "011", "009", "019"}.Contains(Facultad)
+        Me.conModalidad = {EnumsGlobales.HABITAT, EnumsGlobales.ESTOMA, EnumsGlobales.MEDICINA, EnumsGlobales.ECONOMIA}.Contains(Facultad)
     End Sub
 
     ' Limpieza y reseteo del formulario
@@ -585,7 +585,7 @@ Partial Public Class FormularioCicloControl
     End Function
 
     Private Function CasosFacultades(fecha As Date, selector As EnumsGlobales.SELECTOR) As Date
-        Dim facultades_s2 As String() = {"020", "019", "018"}
+        Dim facultades_s2 As String() = {EnumsGlobales.DERECHO, EnumsGlobales.ECONOMIA, EnumsGlobales.CONTADURIA}
         Dim selectores_s2 As EnumsGlobales.SELECTOR() = {EnumsGlobales.SELECTOR.CURSO, EnumsGlobales.SELECTOR.VIGENCIA, EnumsGlobales.SELECTOR.VACACIONES_ALUM}
 
         ' For faculties 020, 019 and 018 in period S2, course, validity and student-vacation dates
