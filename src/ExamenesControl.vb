@@ -134,11 +134,11 @@ Public Class ExamenesControl
             Dim actual = ListaDfcActivos(indice)
             For indice2 As Integer = indice + 1 To ListaDfcActivos.Count - 1
                 Dim siguiente = ListaDfcActivos(indice2)
-                ' True means the two ranges are disjoint, one ending strictly before the other
-                ' starts. Ranges that share a boundary day count as a conflict: one ending on the
-                ' 10th and another starting on the 10th are reported.
-                Dim traslape As Boolean? = actual.Rango.FechaFin < siguiente.Rango.FechaInicio OrElse siguiente.Rango.FechaFin < actual.Rango.FechaInicio
-                If Not traslape Then
+                ' Separate means one range ends strictly before the other starts. Ranges that
+                ' share a boundary day count as a conflict: one ending on the 10th and another
+                ' starting on the 10th are reported.
+                Dim separados As Boolean? = actual.Rango.FechaFin < siguiente.Rango.FechaInicio OrElse siguiente.Rango.FechaFin < actual.Rango.FechaInicio
+                If Not separados Then
                     listaFechas.Add(String.Format("- '{0}' y '{1}'", actual.Nombre, siguiente.Nombre))
                 End If
 

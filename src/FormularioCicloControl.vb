@@ -603,14 +603,14 @@ Partial Public Class FormularioCicloControl
     ''' so the result is Friday 2024-06-21. A Saturday lands 6 days later.
     ''' </summary>
     Private Function CalculaFinCursosVerano(fechaInicio As DateTime) As DateTime
-        Dim fechaJueves As DateTime
+        Dim fechaDosSemanas As DateTime
 
         ' Se suman dos semanas a la fecha de inicio
-        fechaJueves = fechaInicio.AddDays(14)
+        fechaDosSemanas = fechaInicio.AddDays(14)
         ' Calcula los días a sumar para llegar al viernes
-        Dim diasASumar As Integer = (5 - CInt(fechaJueves.DayOfWeek) + 7) Mod 7
+        Dim diasASumar As Integer = (5 - CInt(fechaDosSemanas.DayOfWeek) + 7) Mod 7
         ' Añade los días a la fecha calculada
-        Return fechaJueves.AddDays(diasASumar)
+        Return fechaDosSemanas.AddDays(diasASumar)
     End Function
 
     ' Ajuste del atributo modalidadInscripcion

@@ -89,18 +89,18 @@ Public Class ProcesosControl
     End Sub
     Private Sub CboDetalleMeses_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboDetalleMeses.SelectionChangeCommitted
         Dim opcionMes = CType(cboDetalleMeses.SelectedItem, Opcion)
-        Dim opcionMesSiguiente As Opcion = Nothing
+        Dim opcionMesAnterior As Opcion = Nothing
         Dim cicloActual As CicloEscolar
-        Dim cicloSiguiente As CicloEscolar = Nothing
+        Dim cicloAnterior As CicloEscolar = Nothing
 
         RaiseEvent MostrarPaneles(False)
         If (opcionMes.SinSeleccion) Then
             Me.Inicializar()
             Exit Sub
         End If
-        ' The item after the selected one is passed as the second cycle; the last in the list has
-        ' none, and Nothing is passed.
-        If cboDetalleMeses.SelectedIndex + 1 < cboDetalleMeses.Items.Count Then opcionMesSiguiente = CType(cboDetalleMeses.Items(cboDetalleMeses.SelectedIndex + 1), Opcion)
+        ' The list runs from the newest cycle down, so the item after the selected one is the
+        ' previous cycle; the last in the list has none, and Nothing is passed.
+        If cboDetalleMeses.SelectedIndex + 1 < cboDetalleMeses.Items.Count Then opcionMesAnterior = CType(cboDetalleMeses.Items(cboDetalleMeses.SelectedIndex + 1), Opcion)
 
         ManejoIntefaz.HabilitarControles(True, cboProceso, cboTipo)
         Me.MesSeleccionado = opcionMes.Valor
@@ -108,8 +108,8 @@ Public Class ProcesosControl
         ManejoIntefaz.HabilitarControles(True, cboProceso, cboTipo)
         Me.LimpiarSeleccionProcesos()
         cicloActual = Me.GenerarCiclo(opcionMes)
-        If opcionMesSiguiente IsNot Nothing Then cicloSiguiente = Me.GenerarCiclo(opcionMesSiguiente)
-        RaiseEvent CicloCambiado(cicloActual, cicloSiguiente)
+        If opcionMesAnterior IsNot Nothing Then cicloAnterior = Me.GenerarCiclo(opcionMesAnterior)
+        RaiseEvent CicloCambiado(cicloActual, cicloAnterior)
     End Sub
     Private Sub CboProceso_SelectionChangeCommitted(sender As Object, e As EventArgs) Handles cboProceso.SelectionChangeCommitted
         Dim opcionProceso = CType(cboProceso.SelectedItem, Opcion)

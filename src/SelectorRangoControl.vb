@@ -166,7 +166,7 @@ Public Class SelectorRangoControl
         Return seleccionCompleta
     End Function
 
-    Private Sub dtInicioCursos_ValueChanged(sender As Object, e As EventArgs) Handles dtpInicio.ValueChanged
+    Private Sub DtpInicio_ValueChanged(sender As Object, e As EventArgs) Handles dtpInicio.ValueChanged
         If (Not _inicioCargado) Then
             Return
         End If
@@ -179,7 +179,7 @@ Public Class SelectorRangoControl
         RaiseEvent ActualizarInformacion(_selector)
     End Sub
 
-    Private Sub dtFinCursos_ValueChanged(sender As Object, e As EventArgs) Handles dtpFin.ValueChanged
+    Private Sub DtpFin_ValueChanged(sender As Object, e As EventArgs) Handles dtpFin.ValueChanged
         If (Not _finCargado) Then
             Return
         End If
