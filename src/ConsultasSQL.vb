@@ -64,14 +64,14 @@ Friend Module ConsultasSQL
 
     Public Function ObtenerPeriodos() As DataTable
         ' Only active periods are listed, grouped by type and then by their stored order.
-        Dim sentecia_sql As String = "SELECT
+        Dim sentencia_sql As String = "SELECT
                              periodo AS id,
                              clave_tipo_periodo AS tipo
                          FROM DetallesPeriodos
                          WHERE activo = 1
                          ORDER BY clave_tipo_periodo, orden"
 
-        Return _consultor.Ejecutar(sentecia_sql, False, Enumeradores.TipoResultado.DataTable, Nothing)
+        Return _consultor.Ejecutar(sentencia_sql, False, Enumeradores.TipoResultado.DataTable, Nothing)
     End Function
 
     Public Function ObtenerTipoModalidadInscripcion() As DataTable
@@ -265,14 +265,14 @@ Friend Module ConsultasSQL
         Dim sp_nombre As String = "RestaurarRequisitosAlumnos"
 
         ' Adeudos and procesos varios send their student keys as text built by
-        ' RetonrarTextoClaves.
+        ' RetornarTextoClaves.
         Dim parametros As New Dictionary(Of String, Object) From {{"@evaluacionDocente", requisitos.EvaluacionDocente},
                                     {"@pagoInscripcion", requisitos.PagoInscripcion},
                                     {"@accesoCorreoJALVIVIO", requisitos.AccesoCorreoJALVIVIO},
                                     {"@adeudosVarios", requisitos.AdeudosVarios.Activo},
-                                    {"@alumnosAdeudosVarios", requisitos.AdeudosVarios.RetonrarTextoClaves()},
+                                    {"@alumnosAdeudosVarios", requisitos.AdeudosVarios.RetornarTextoClaves()},
                                     {"@procesosVarios", requisitos.ProcesosVarios.Activo},
-                                    {"@alumnosProcesosVarios", requisitos.ProcesosVarios.RetonrarTextoClaves()},
+                                    {"@alumnosProcesosVarios", requisitos.ProcesosVarios.RetornarTextoClaves()},
                                     {"@actualizaFotografia", requisitos.ActualizaFotografia},
                                     {"@verificacionTutoria", requisitos.VerificacionTutoria.Activo}}
         Dim dt As DataTable = _consultor.Ejecutar(sp_nombre, True, Enumeradores.TipoResultado.DataTable, parametros)

@@ -98,7 +98,7 @@ Public Class ExamenesControl
 
         ' The kind of range check is chosen from the first active entry only.
         If ListaDfcActivos(0).Proceso.EsProcesoExamenFinal AndAlso Not ValidarRangosFinales(ListaDfcActivos) Then Return False
-        If ListaDfcActivos(0).Proceso.EsProcesoExamenPacial AndAlso Not ValidarRangosParciales(ListaDfcActivos) Then Return False
+        If ListaDfcActivos(0).Proceso.EsProcesoExamenParcial AndAlso Not ValidarRangosParciales(ListaDfcActivos) Then Return False
 
         ' The ByRef list is replaced only when every check passes. On False it keeps what the
         ' caller passed in.

@@ -25,21 +25,21 @@ Public Class FormularioProcesoControl
         End Get
     End Property
 
-    Dim _procesosFiltados As Boolean
+    Dim _procesosFiltrados As Boolean
     ''' <summary>
     ''' The setter does nothing when the value is unchanged or no current cycle is set; otherwise it
     ''' rebinds the grid.
     ''' </summary>
     Public Property ProcesosFiltrados As Boolean
         Get
-            Return _procesosFiltados
+            Return _procesosFiltrados
         End Get
         Set
-            If _procesosFiltados = Value Then Return
+            If _procesosFiltrados = Value Then Return
             If CicloEscolarActual Is Nothing Then Return
 
-            _procesosFiltados = Value
-            FiltarRegistrosXFecha()
+            _procesosFiltrados = Value
+            FiltrarRegistrosXFecha()
         End Set
     End Property
 
@@ -86,7 +86,7 @@ Public Class FormularioProcesoControl
         ' Handlers are attached in Load, so events raised by the child controls before Load are
         ' not handled.
         AddHandler ProcesosControl.ActualizarParametros, AddressOf ActualizarInformacionProceso
-        AddHandler ProcesosControl.ActualizarParametrosPaciales, AddressOf ActualizarInformacionVariosProcesos
+        AddHandler ProcesosControl.ActualizarParametrosParciales, AddressOf ActualizarInformacionVariosProcesos
         AddHandler ProcesosControl.CicloCambiado, AddressOf CargarInformacionRegistrada
         AddHandler ProcesosControl.MostrarPaneles, AddressOf MostrarPaneles
 
@@ -313,7 +313,7 @@ Public Class FormularioProcesoControl
         ProcesosFiltrados = Not ProcesosFiltrados
     End Sub
 
-    Private Sub FiltarRegistrosXFecha()
+    Private Sub FiltrarRegistrosXFecha()
         Dim hoy = Date.Today
         Dim dvProcesos As New DataView(dtProcesos)
 

@@ -119,7 +119,7 @@ Public Class Proceso
     End Function
 
     ' Parciales y finales cuentan tanto la captura como la programación de calificaciones.
-    Public Function EsProcesoExamenPacial() As Boolean
+    Public Function EsProcesoExamenParcial() As Boolean
         Return {EnumsGlobales.ID_PROCESOS.CAPTURA_CALIF_PARCIALES, EnumsGlobales.ID_PROCESOS.PROGRAMACION_CALIF_PARCIALES}.Contains(Me.Proc)
     End Function
 

@@ -3,7 +3,7 @@ Imports Calcular_Ciclo_Periodo
 Public Class ProcesosControl
 #Region "EVENTOS"
     Public Event ActualizarParametros(ByVal proceso As Proceso)
-    Public Event ActualizarParametrosPaciales(ByVal procesos As List(Of Proceso))
+    Public Event ActualizarParametrosParciales(ByVal procesos As List(Of Proceso))
     Public Event CicloCambiado(ByVal cicloEscolarActual As CicloEscolar, ByVal cicloEscolarAnterior As CicloEscolar)
     Public Event MostrarPaneles(ByVal mostrar As Boolean)
 #End Region
@@ -165,7 +165,7 @@ Public Class ProcesosControl
 
         If (Not (Me.MesSeleccionado Is Nothing) AndAlso Me.ElProcesoFueSeleccionado()) Then
             procesos = Me.GenerarListaProcesos()
-            RaiseEvent ActualizarParametrosPaciales(procesos)
+            RaiseEvent ActualizarParametrosParciales(procesos)
         End If
 
     End Sub

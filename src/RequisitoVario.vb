@@ -22,7 +22,7 @@ Public Class RequisitoVario
     ''' <summary>
     ''' Joins keys with commas, e.g. {"A1","B2"} gives "A1,B2"; a Nothing list gives "".
     ''' </summary>
-    Public Function RetonrarTextoClaves() As String
+    Public Function RetornarTextoClaves() As String
         Return If(ClavesAlumnos IsNot Nothing, String.Join(",", ClavesAlumnos.ToArray()), "")
     End Function
 End Class

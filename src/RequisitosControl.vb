@@ -133,7 +133,7 @@ Public Class RequisitosControl
     End Function
 
     Private Function ValidarVerificacionTutoria(ByRef verificacionTutoria As RequisitoTutoria) As Boolean
-        Dim generacionIncial, generacionLimite, AnioLimite As Integer
+        Dim generacionInicial, generacionLimite, AnioLimite As Integer
 
         ' When tutoring is off, the argument is never assigned, so the caller keeps the default
         ' RequisitoTutoria it created.
@@ -141,7 +141,7 @@ Public Class RequisitosControl
             Return True
         End If
 
-        generacionIncial = dtpGeneracionI.Value.Year
+        generacionInicial = dtpGeneracionI.Value.Year
         generacionLimite = dtpGeneracionf.Value.Year
         ' S1 takes the enrollment cycle's start year and S2 its end year; any other period falls
         ' back to the start year. For example, with an enrollment cycle of 2024–2025, S2 caps the
@@ -149,15 +149,15 @@ Public Class RequisitosControl
         AnioLimite = If(CicloEscolar.Periodo = "S1", CicloInscripcion.AnioInicio, If(CicloEscolar.Periodo = "S2", CicloInscripcion.AnioFin, CicloInscripcion.AnioInicio))
 
         ' The initial generation must not be later than the limit generation.
-        If generacionIncial > generacionLimite Then
+        If generacionInicial > generacionLimite Then
             MensajeAviso("La generación inicial no puede ser menor que la generación límite.", "AVISO")
             Return False
-        ElseIf generacionLimite > AnioLimite OrElse generacionIncial > AnioLimite Then
+        ElseIf generacionLimite > AnioLimite OrElse generacionInicial > AnioLimite Then
             MensajeAviso($"El rango  generaciones no puede ser mayor que el año del ciclo escolar: {CicloInscripcion.ToString()}", "AVISO")
             Return False
         Else
             ' CShort cannot overflow because both pickers are limited to years 2017–2050.
-            verificacionTutoria = New RequisitoTutoria(chbVerTut.Checked, CShort(generacionIncial), CShort(generacionLimite))
+            verificacionTutoria = New RequisitoTutoria(chbVerTut.Checked, CShort(generacionInicial), CShort(generacionLimite))
             Return True
         End If
     End Function
@@ -227,11 +227,11 @@ Public Class RequisitosControl
     End Sub
 
     Private Sub tbxAdeudosV_KeyUp(sender As Object, e As KeyEventArgs) Handles tbxAdeudosV.KeyUp
-        TextoLimtado(tbxAdeudosV, lbCapAdeudos)
+        TextoLimitado(tbxAdeudosV, lbCapAdeudos)
     End Sub
 
     Private Sub tbxProcesosV_KeyUp(sender As Object, e As KeyEventArgs) Handles tbxProcesosV.KeyUp
-        TextoLimtado(tbxProcesosV, lbCapProcesos)
+        TextoLimitado(tbxProcesosV, lbCapProcesos)
     End Sub
 
     Private Sub ChbAdeudosV_CheckedChanged(sender As Object, e As EventArgs) Handles chbAdeudosV.CheckedChanged
@@ -253,7 +253,7 @@ Public Class RequisitosControl
         End Select
     End Sub
 
-    Public Sub TextoLimtado(tbx As TextBox, contador As Label)
+    Public Sub TextoLimitado(tbx As TextBox, contador As Label)
         ' Shows the characters left. For example, 25 typed with MaxLength 80 shows 55. It updates
         ' only on KeyUp.
         contador.Text = CStr(tbx.MaxLength - tbx.Text.Length)

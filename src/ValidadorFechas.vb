@@ -432,13 +432,13 @@ Public Module ValidadorFechas
         'SE CORRIGE EL BUG AL NO PERMITIR SUPERPONER ACTIVIDADES-TOMA DE PROTESTA-CLAUSURA- CON DISTINTO TIPO DE PROCESO
 
         If (registrado.Proc = proceso.Proc AndAlso Not registrado.EsProcesoDeInscripcion AndAlso
-            Not registrado.EsProcesoDePreinscripcion AndAlso Not registrado.EsProcesoExamenPacial) Then
+            Not registrado.EsProcesoDePreinscripcion AndAlso Not registrado.EsProcesoExamenParcial) Then
             Return False
         End If
 
         ' Partial exams of the same Proc clash only when Tipo is also equal. A different Tipo
         ' falls through to the rules below.
-        If registrado.Proc = proceso.Proc AndAlso registrado.EsProcesoExamenPacial AndAlso registrado.Tipo = proceso.Tipo Then
+        If registrado.Proc = proceso.Proc AndAlso registrado.EsProcesoExamenParcial AndAlso registrado.Tipo = proceso.Tipo Then
             Return False
         End If
 

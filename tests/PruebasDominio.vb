@@ -34,7 +34,7 @@ Public Class PruebasDominio
         Assert.True(New Proceso(ID.INSCRIPCIONESS, TIPO.ALTAS_BAJAS_DUI).ConHoras())
         Assert.False(New Proceso(ID.INSCRIPCIONESS, TIPO.NORMALES).ConHoras())
         Assert.True(New Proceso(ID.CAPTURA_CALIF_FINALES, TIPO.ORDINARIO).EsProcesoExamenFinal())
-        Assert.False(New Proceso(ID.CAPTURA_CALIF_FINALES, TIPO.ORDINARIO).EsProcesoExamenPacial())
+        Assert.False(New Proceso(ID.CAPTURA_CALIF_FINALES, TIPO.ORDINARIO).EsProcesoExamenParcial())
 
         Dim seleccion As New Proceso
         Assert.Equal(EnumsGlobales.MODOPANTALLA.DESCONOCIDO, seleccion.ModoPantalla())
