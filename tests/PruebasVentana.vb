@@ -1,7 +1,7 @@
 ''' <summary>
-''' Una prueba por trabajo del programa, desde la ventana principal como la abre Sub Main.
+''' Lo que hace el programa, desde la ventana principal como la abre Sub Main.
 ''' </summary>
-Public Class PruebasTrabajos
+Public Class PruebasVentana
 
     Public Sub New()
         BaseDatos.Preparar()
