@@ -157,7 +157,8 @@ Public Class FormularioProcesoControl
     Private Function CargarRangoFechaProceso() As RangosSemestre
         Dim rangos As New RangosSemestre
         Dim dtRango = ConsultasSQL.ObtenerRangoInsercion(CicloEscolarActual)
-        Dim dtRangoCursosAnterior = ConsultasSQL.ObtenerRangoCursos(CicloEscolarAnterior)
+        ' The last cycle of the list has no previous one, so there is no previous course to load.
+        Dim dtRangoCursosAnterior = If(CicloEscolarAnterior Is Nothing, Nothing, ConsultasSQL.ObtenerRangoCursos(CicloEscolarAnterior))
         Dim dtRangoEntreAnio = ConsultasSQL.ObtenerVacacionesEntrePeriodos(CicloEscolarActual)
         If dtRango Is Nothing OrElse dtRango.Rows.Count = 0 Then
             Throw New OperationCanceledException("Ocurrió un error al cargar el rango de fechas insercion del proceso. Por favor, intentelo de nuevo.")
@@ -170,7 +171,7 @@ Public Class FormularioProcesoControl
 
         rangos.RangoNormal = New RangoFechas(rangoNormal("inicio").ToString, rangoNormal("fin").ToString)
         rangos.RangoPreinscripcion = New RangoFechas(rangoPreinscripcion("inicio").ToString, rangoPreinscripcion("fin").ToString)
-        rangos.RangoCursoAnterior = New RangoFechas(dtRangoCursosAnterior.Rows(0)("inicio_cursos").ToString, dtRangoCursosAnterior.Rows(0)("fin_cursos").ToString)
+        If dtRangoCursosAnterior IsNot Nothing AndAlso dtRangoCursosAnterior.Rows.Count > 0 Then rangos.RangoCursoAnterior = New RangoFechas(dtRangoCursosAnterior.Rows(0)("inicio_cursos").ToString, dtRangoCursosAnterior.Rows(0)("fin_cursos").ToString)
         rangos.RangoVacacionesEntreCiclos = New RangoFechas(dtRangoEntreAnio.Rows(0)("inicio_periodo_vacacional").ToString, dtRangoEntreAnio.Rows(0)("fin_periodo_vacacional").ToString)
 
         Return rangos

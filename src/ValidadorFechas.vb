@@ -195,8 +195,8 @@ Public Module ValidadorFechas
         fechaInicio = rangosSemestre.RangoPreinscripcion.FechaInicio
         fechaFin = rangosSemestre.RangoPreinscripcion.FechaFin.Value
 
-        If proceso.EsProcesoDePreinscripcion Then
-            ' Preinscription may start the day after the previous course ends.
+        If proceso.EsProcesoDePreinscripcion AndAlso rangosSemestre.RangoCursoAnterior?.FechaFin IsNot Nothing Then
+            ' Preinscription may start the day after the previous course ends, when that end is known.
             fechaInicio = rangosSemestre.RangoCursoAnterior.FechaFin?.AddDays(1)
         End If
         If proceso.Proc = EnumsGlobales.ID_PROCESOS.SERVICIO_SOCIAL Then '1 MES ANTES DEL INICIO DE SEMESTRE

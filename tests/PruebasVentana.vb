@@ -236,6 +236,22 @@ Public Class PruebasVentana
         Assert.Equal("06", registro("id_proceso"))
         Assert.Equal(31, registro("id_tipo_proceso"))
         Assert.Equal("Acudir a la coordinación", registro("instrucciones"))
+
+        ' Con un solo ciclo registrado no hay ciclo anterior ni fin de sus cursos.
+        Consultar("DELETE FROM ModalidadInscripciones WHERE periodo = 'S2'; DELETE FROM CiclosEscolares WHERE periodo = 'S2'")
+        EnHiloUI(Sub()
+                     Using ventana = AbrirProcesos(), dialogos As New Dialogos
+                         Dim formulario = ventana.FormularioProcesoControl1
+                         ElegirPreinscripcion(formulario)
+                         Clic(formulario.RequisitosControl.btnEditar)
+                         formulario.FechasControl.mcInicio.SetDate(Today)
+                         formulario.FechasControl.mcFinal.SetDate(Today)
+                         formulario.DatosEnviarControl.tbxInstrucciones.Text = "Acudir a la coordinación"
+                         Clic(formulario.btnAceptar)
+                         Assert.Equal("PROCESO REGISTRADO", dialogos.Ultimo)
+                     End Using
+                 End Sub)
+        Assert.Equal(1, Consultar("SELECT * FROM CalendarioProcesos WHERE id_proceso = '02'").Rows.Count)
     End Sub
 
     <Fact>
