@@ -246,7 +246,6 @@ Public Class PruebasVentana
                          Clic(formulario.RequisitosControl.btnEditar)
                          formulario.FechasControl.mcInicio.SetDate(Today)
                          formulario.FechasControl.mcFinal.SetDate(Today)
-                         formulario.DatosEnviarControl.tbxInstrucciones.Text = "Acudir a la coordinación"
                          Clic(formulario.btnAceptar)
                          Assert.Equal("PROCESO REGISTRADO", dialogos.Ultimo)
                      End Using
